@@ -5,8 +5,9 @@ Module Mail
 		''' Body is sent as HTML and port 25 is used unless the caller says otherwise.
 		''' </summary>
 		Public Shared Sub SendMail(ByVal From As [String], ByVal [To] As [String], ByVal Subject As [String], ByVal Body As [String], ByVal MailServer As [String], Optional ByVal IsBodyHtml As Boolean = True, Optional ByVal MailPort As Integer = 25, Optional ByVal Attachments As [String]() = Nothing, Optional ByVal AuthUsername As [String] = Nothing, Optional ByVal AuthPassword As [String] = Nothing)
-			Dim Smtp As New SmtpClient(MailServer, MailPort) 
-			Dim Message As New MailMessage(From, [To], Subject, Body)
+			Using Smtp As New SmtpClient(MailServer, MailPort)
+			' Mono's MailMessage.Dispose leaves the attachment files open, so they are disposed too.
+			Using Message As New MailMessage(From, [To], Subject, Body), MessageAttachments As AttachmentCollection = Message.Attachments
 
 			Message.IsBodyHtml = IsBodyHtml
 
@@ -24,6 +25,8 @@ Module Mail
 			End If
 
 			Smtp.Send(Message)
+			End Using
+			End Using
 		End Sub 
 	End Class
 	Sub Main() 
