@@ -4,7 +4,7 @@ Module Mail
 		''' <summary>
 		''' Body is sent as HTML and port 25 is used unless the caller says otherwise.
 		''' </summary>
-		Public Shared Sub SendMail(ByVal From As [String], ByVal [To] As [String], ByVal Subject As [String], ByVal Body As [String], ByVal MailServer As [String], Optional ByVal IsBodyHtml As Boolean = True, Optional ByVal MailPort As Integer = 25, Optional ByVal Attachments As [String]() = Nothing, Optional ByVal AuthUsername As [String] = Nothing, Optional ByVal AuthPassword As [String] = Nothing)
+		Public Shared Sub SendMail(ByVal From As String, ByVal [To] As String, ByVal Subject As String, ByVal Body As String, ByVal MailServer As String, Optional ByVal IsBodyHtml As Boolean = True, Optional ByVal MailPort As Integer = 25, Optional ByVal Attachments As String() = Nothing, Optional ByVal AuthUsername As String = Nothing, Optional ByVal AuthPassword As String = Nothing)
 			Using Smtp As New SmtpClient(MailServer, MailPort)
 			' Mono's MailMessage.Dispose leaves the attachment files open, so they are disposed too.
 			Using Message As New MailMessage(From, [To], Subject, Body), MessageAttachments As AttachmentCollection = Message.Attachments
@@ -18,7 +18,7 @@ Module Mail
 			End If
 
 			If Not(Attachments Is Nothing) Then
-				For Each attachment As [String] In Attachments
+				For Each attachment As String In Attachments
 					' A path that cannot be opened throws here, so no message is sent.
 					Message.Attachments.Add(New Attachment(attachment))
 				Next
