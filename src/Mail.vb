@@ -6,26 +6,26 @@ Module Mail
 		''' </summary>
 		Public Shared Sub SendMail(ByVal From As String, ByVal [To] As String, ByVal Subject As String, ByVal Body As String, ByVal MailServer As String, Optional ByVal IsBodyHtml As Boolean = True, Optional ByVal MailPort As Integer = 25, Optional ByVal Attachments As String() = Nothing, Optional ByVal AuthUsername As String = Nothing, Optional ByVal AuthPassword As String = Nothing)
 			Using Smtp As New SmtpClient(MailServer, MailPort)
-			' Mono's MailMessage.Dispose leaves the attachment files open, so they are disposed too.
-			Using Message As New MailMessage(From, [To], Subject, Body), MessageAttachments As AttachmentCollection = Message.Attachments
+				' Mono's MailMessage.Dispose leaves the attachment files open, so they are disposed too.
+				Using Message As New MailMessage(From, [To], Subject, Body), MessageAttachments As AttachmentCollection = Message.Attachments
 
-			Message.IsBodyHtml = IsBodyHtml
+					Message.IsBodyHtml = IsBodyHtml
 
-			' Login is used only when both username and password are given; either one alone sends
-			' without credentials.
-			If Not(AuthUsername Is Nothing) AndAlso Not(AuthPassword Is Nothing) Then
-				Smtp.Credentials = New System.Net.NetworkCredential(AuthUsername, AuthPassword)
-			End If
+					' Login is used only when both username and password are given; either one alone sends
+					' without credentials.
+					If Not(AuthUsername Is Nothing) AndAlso Not(AuthPassword Is Nothing) Then
+						Smtp.Credentials = New System.Net.NetworkCredential(AuthUsername, AuthPassword)
+					End If
 
-			If Not(Attachments Is Nothing) Then
-				For Each attachment As String In Attachments
-					' A path that cannot be opened throws here, so no message is sent.
-					Message.Attachments.Add(New Attachment(attachment))
-				Next
-			End If
+					If Not(Attachments Is Nothing) Then
+						For Each attachment As String In Attachments
+							' A path that cannot be opened throws here, so no message is sent.
+							Message.Attachments.Add(New Attachment(attachment))
+						Next
+					End If
 
-			Smtp.Send(Message)
-			End Using
+					Smtp.Send(Message)
+				End Using
 			End Using
 		End Sub 
 	End Class
